@@ -470,7 +470,7 @@ Module basStartUp
                         Dim pstrExeName As String = Space(260)
                         Dim lngResult As Integer
                         'ShellExecuteとともに呼び出すことのできる実行ファイルの名前を検索
-                        lngResult = clsLib.FindExecutable(pstrFileName, Nothing, pstrExeName)
+                        lngResult = clsPrintCtl.FindExecutable(pstrFileName, Nothing, pstrExeName)
                         ' The returned path is cut at the first null character.
                         pstrExeName = Left$(pstrExeName, InStr(pstrExeName, vbNullChar) - 1)
                         ' Win32 FindExecutable uses return values under 32 as error codes.

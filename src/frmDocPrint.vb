@@ -1056,7 +1056,7 @@ Public Class frmDocPrint
 					If strExt = ".PDF" And gstrPDF_AppName = "" Then
 						'PDFアプリケーションが登録されていない場合はここで登録
 						Dim strDir As String = Space(260)
-						Dim intRes As Integer = clsLib.FindExecutable(pstrFileName, Nothing, strDir)
+						Dim intRes As Integer = clsPrintCtl.FindExecutable(pstrFileName, Nothing, strDir)
 						' FindExecutable fills the 260-character buffer with a NUL-terminated
 						' path, and only the text before the first NUL is kept.
 						strDir = Strings.Left(strDir, InStr(strDir, vbNullChar) - 1)
