@@ -203,7 +203,7 @@ Public Class clsCommandLine
 			Try
 				Integer.Parse(m_astrCmdParmPage(0))
 				Integer.Parse(m_astrCmdParmPage(1))
-				If Integer.Parse(m_astrCmdParmPage(0)) > Integer.Parse(m_astrCmdParmPage(1)) Or Integer.Parse(m_astrCmdParmPage(1)) > 0 Then
+				If Integer.Parse(m_astrCmdParmPage(0)) > Integer.Parse(m_astrCmdParmPage(1)) And Integer.Parse(m_astrCmdParmPage(1)) > 0 Then
 					m_astrCmdParmPage(1) = m_astrCmdParmPage(0)
 				End If
 				m_bIsParmPage = True
@@ -226,7 +226,7 @@ Public Class clsCommandLine
 		
 		m_bIsParmNoMsg = False
 		If Not m_bIsParmPrintFile = False Or Not m_bIsParmPrintList = False Then
-			If f_パラメータ有無(pstrCommandLine, "") Then
+			If f_パラメータ有無(pstrCommandLine, "/NoMsg") Then
 				m_bIsParmNoMsg = True
 			End If
 			Exit Function

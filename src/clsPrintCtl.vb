@@ -65,7 +65,7 @@ Public Class clsPrintCtl
 
     Public Declare Ansi Function FindExecutable Lib "shell32.dll" Alias "FindExecutableA" ( _
         ByVal lpFile As String, _
-        ByVal lpDirectory As String, ByVal lpResult As String) As Integer
+        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpDirectory As String, ByVal lpResult As String) As Integer
 
     Private Enum E_OLECMDID As Integer
         OLECMDID_OPEN = 1
