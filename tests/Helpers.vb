@@ -1,0 +1,78 @@
+Imports System.Text
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Shared set-up: a fresh program state, temporary folders, Shift_JIS files, and running the
+''' program's own start (basStartUp.main) with a check on the main window once it is idle.
+''' </summary>
+Friend Module Helpers
+
+    ''' <summary>The folder of AllPrint.exe, where the program keeps its INI and saved list.</summary>
+    Friend ReadOnly AppDir As String = Path.GetDirectoryName(GetType(basStartUp).Assembly.Location)
+    Friend ReadOnly SavedList As String = Path.Combine(AppDir, "_PrintList.$$$")
+    Friend ReadOnly SJIS As Encoding = Encoding.GetEncoding("Shift_JIS")
+
+    Friend Function NewFolder() As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath, "allprint-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(strDir)
+        Return strDir
+    End Function
+
+    ''' <summary>A path as it is written on the command line, with \ (PLAN: / marks an option).</summary>
+    Friend Function Win(ByVal path As String) As String
+        Return path.Replace("/", "\")
+    End Function
+
+    Friend Sub WriteSJIS(ByVal path As String, ParamArray lines() As String)
+        File.WriteAllLines(path, lines, SJIS)
+    End Sub
+
+    Friend Function ReadSJIS(ByVal path As String) As String
+        Return If(File.Exists(path), File.ReadAllText(path, SJIS), "")
+    End Function
+
+    ''' <summary>Fresh globals as at a program start, with the INI file given (a new one in a temp folder by default).</summary>
+    Friend Function Reset(Optional ByVal ini As String = Nothing) As String
+        pobjCmd = New clsCommandLine
+        gstrIniFileName = If(ini, Path.Combine(NewFolder(), "AllPrint.ini"))
+        gsLogFile = ""
+        gbDocListOpen = False
+        gbCancelFlg = False
+        pstrOpenPrinter = Nothing
+        gstrPDF_AppName = ""
+        gbPDFPrintAction = False
+        pb次の文書に印刷ページを引き継ぐ = False
+        Return gstrIniFileName
+    End Function
+
+    ''' <summary>
+    ''' Runs the program's start with args; once the main window is idle, check gets it and the
+    ''' window is closed, as a user would close it.
+    ''' </summary>
+    Friend Sub RunMain(ByVal args() As String, ByVal check As Action(Of frmDocPrint))
+        Dim failure As Exception = Nothing
+        Dim done As Boolean = False
+        Dim onIdle As EventHandler =
+            Sub(sender, e)
+                Dim frm As frmDocPrint = Application.OpenForms.OfType(Of frmDocPrint).FirstOrDefault
+                If done OrElse frm Is Nothing OrElse Not frm.Visible Then Return
+                done = True
+                Try
+                    check(frm)
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                frm.Close()
+            End Sub
+        AddHandler Application.Idle, onIdle
+        Try
+            basStartUp.main(args)
+        Finally
+            RemoveHandler Application.Idle, onIdle
+        End Try
+        Assert.True(done, "the main window did not open")
+        If failure IsNot Nothing Then Throw failure
+    End Sub
+
+End Module
