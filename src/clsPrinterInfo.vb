@@ -178,19 +178,19 @@ Public Class clsPrinterInfo
         ''' PtrToStructure reads these fields sequentially, so their order and count must match the
         ''' level 2 buffer.
         ''' </summary>
-        Dim pServerName As Integer
-        Dim pPrinterName As Integer
-        Dim pShareName As Integer
-        Dim pPortName As Integer
-        Dim pDriverName As Integer
-        Dim pComment As Integer
-        Dim pLocation As Integer
-        Dim pDevMode As Integer
-        Dim pSepFile As Integer
-        Dim pPrintProcessor As Integer
-        Dim pDatatype As Integer
-        Dim pParameters As Integer
-        Dim pSecurityDescriptor As Integer
+        Dim pServerName As String
+        Dim pPrinterName As String
+        Dim pShareName As String
+        Dim pPortName As String
+        Dim pDriverName As String
+        Dim pComment As String
+        Dim pLocation As String
+        Dim pDevMode As IntPtr
+        Dim pSepFile As String
+        Dim pPrintProcessor As String
+        Dim pDatatype As String
+        Dim pParameters As String
+        Dim pSecurityDescriptor As IntPtr
         Dim Attributes As Integer
         Dim Priority As Integer
         Dim DefaultPriority As Integer

@@ -34,6 +34,9 @@ Friend Module Helpers
 
     ''' <summary>Fresh globals as at a program start, with the INI file given (a new one in a temp folder by default).</summary>
     Friend Function Reset(Optional ByVal ini As String = Nothing) As String
+        ' Mono's PrintDocument keeps the printer it was made with, so a run that changed the default
+        ' doesn't restore it: each test starts from OfficePrinter.
+        Process.Start("lpoptions", "-d OfficePrinter").WaitForExit()
         pobjCmd = New clsCommandLine
         gstrIniFileName = If(ini, Path.Combine(NewFolder(), "AllPrint.ini"))
         gsLogFile = ""
@@ -74,5 +77,25 @@ Friend Module Helpers
         Assert.True(done, "the main window did not open")
         If failure IsNot Nothing Then Throw failure
     End Sub
+
+    ''' <summary>Runs the program's start with args and returns the lines the stand-ins printed.</summary>
+    Friend Function PrintLines(ParamArray args() As String) As String()
+        Dim writer As New StringWriter
+        Dim original As TextWriter = Console.Out
+        Console.SetOut(writer)
+        Try
+            basStartUp.main(args)
+        Finally
+            Console.SetOut(original)
+        End Try
+        Return writer.ToString.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    ''' <summary>A document of the stand-ins' plain model: text pages split by form feeds.</summary>
+    Friend Function Doc(ByVal folder As String, ByVal name As String, Optional ByVal pages As Integer = 3) As String
+        Dim strPath As String = Path.Combine(folder, name)
+        File.WriteAllText(strPath, String.Join(vbFormFeed, Enumerable.Range(1, pages)))
+        Return strPath
+    End Function
 
 End Module
