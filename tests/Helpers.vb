@@ -37,6 +37,7 @@ Friend Module Helpers
         ' Mono's PrintDocument keeps the printer it was made with, so a run that changed the default
         ' doesn't restore it: each test starts from OfficePrinter.
         Process.Start("lpoptions", "-d OfficePrinter").WaitForExit()
+        File.Delete(SavedList)
         pobjCmd = New clsCommandLine
         gstrIniFileName = If(ini, Path.Combine(NewFolder(), "AllPrint.ini"))
         gsLogFile = ""
@@ -96,6 +97,74 @@ Friend Module Helpers
         Dim strPath As String = Path.Combine(folder, name)
         File.WriteAllText(strPath, String.Join(vbFormFeed, Enumerable.Range(1, pages)))
         Return strPath
+    End Function
+
+    ''' <summary>
+    ''' Runs action while the modal windows it opens get the replies in turn; a window with no reply
+    ''' left is closed. Returns the windows' texts (a message box's message).
+    ''' </summary>
+    Friend Function Answering(ByVal replies() As Action(Of Form), ByVal action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim queue As New Queue(Of Action(Of Form))(replies)
+        Dim answered As New HashSet(Of Form)
+        Dim objTimer As New Timer With {.Interval = 100}
+        AddHandler objTimer.Tick,
+            Sub(sender, e)
+                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                    If frm.Modal AndAlso frm.Visible AndAlso answered.Add(frm) Then
+                        Dim field As Reflection.FieldInfo = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                        shown.Add(If(field Is Nothing, frm.Text, CStr(field.GetValue(frm))))
+                        If queue.Count > 0 Then
+                            queue.Dequeue()(frm)
+                        Else
+                            frm.Close()
+                        End If
+                    End If
+                Next
+            End Sub
+        objTimer.Start()
+        Try
+            action()
+        Finally
+            objTimer.Dispose()
+        End Try
+        Return shown
+    End Function
+
+    ''' <summary>A reply that clicks the window's button of that text (a message box's OK, Yes, No, Cancel).</summary>
+    Friend Function Click(ByVal text As String) As Action(Of Form)
+        Return Sub(frm) frm.Controls.OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
+    End Function
+
+    ''' <summary>Calls a private member of the window, as its own events do.</summary>
+    Friend Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Function
+
+    <System.Runtime.InteropServices.DllImport("libc")>
+    Private Function dup(ByVal fd As Integer) As Integer
+    End Function
+    <System.Runtime.InteropServices.DllImport("libc")>
+    Private Function dup2(ByVal oldfd As Integer, ByVal newfd As Integer) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Runs action with the process's standard output (file descriptor 1, where native code and
+    ''' started programs write) sent to a file; returns what was written once the programs had time.
+    ''' </summary>
+    Friend Function NativeOutput(ByVal action As Action) As String
+        Dim strFile As String = Path.Combine(NewFolder(), "out.txt")
+        Using stream As New FileStream(strFile, FileMode.Create)
+            Dim saved As Integer = dup(1)
+            dup2(stream.SafeFileHandle.DangerousGetHandle.ToInt32, 1)
+            Try
+                action()
+                Threading.Thread.Sleep(1000)
+            Finally
+                dup2(saved, 1)
+            End Try
+        End Using
+        Return File.ReadAllText(strFile)
     End Function
 
 End Module
