@@ -114,11 +114,12 @@ Friend Module Helpers
                     If frm.Modal AndAlso frm.Visible AndAlso answered.Add(frm) Then
                         Dim field As Reflection.FieldInfo = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                         shown.Add(If(field Is Nothing, frm.Text, CStr(field.GetValue(frm))))
-                        If queue.Count > 0 Then
+                        Try
                             queue.Dequeue()(frm)
-                        Else
+                        Catch ex As Exception
+                            shown.Add("no reply: " & ex.Message)
                             frm.Close()
-                        End If
+                        End Try
                     End If
                 Next
             End Sub
