@@ -308,7 +308,7 @@ Public Class clsPrintCtl
                         ' 処理なし
                     Else
                         If clsLib.MsgYesNo("印刷を終了しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, Nothing) = MsgBoxResult.Yes Then
-                            Exit For
+                            Exit Function
                         End If
                     End If
                 End If
@@ -392,14 +392,16 @@ Public Class clsPrintCtl
 
         Try
             attr = System.IO.File.GetAttributes(pstrFileName)
-            If attr = IO.FileAttributes.Directory Then
+            If (attr And IO.FileAttributes.Directory) = IO.FileAttributes.Directory Then
                 For Each tFileName In System.IO.Directory.GetDirectories(pstrFileName)
                     ' gf_chkLicense receives the number of entries collected so far, before this
-                    ' one is added. False stops the whole collection and returns False.
+                    ' folder is searched. False stops the whole collection and returns False.
                     If gf_chkLicense(poFileCollect.Count) = False Then
                         Return False
                     End If
-                    poFileCollect.Add(tFileName)
+                    If f_FileGet(tFileName, poFileCollect) = False Then
+                        Return False
+                    End If
                 Next
                 For Each tFileName In System.IO.Directory.GetFiles(pstrFileName)
                     If f_FileGet2(tFileName, poFileCollect) = False Then
@@ -433,7 +435,7 @@ Public Class clsPrintCtl
 
         Try
             attr = System.IO.File.GetAttributes(pstrFileName)
-            If attr = IO.FileAttributes.Directory Then
+            If (attr And IO.FileAttributes.Directory) = IO.FileAttributes.Directory Then
                 Return f_FileGet(pstrFileName, poFileCollect)
             Else
                 tstrEx = Path.GetExtension(pstrFileName).ToUpper
@@ -1266,7 +1268,7 @@ Public Class clsPrintCtl
 
         ElseIf Not IO.File.Exists(pstrFileName) Then
             clsLib.ErrMsg("ファイルが存在しません。" & vbCrLf & "[" & pstrFileName & "]", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
-            Exit Function
+            Return False
 
         End If
 
@@ -1310,20 +1312,25 @@ Public Class clsPrintCtl
                 If (Not m_b文書毎の確認ダイアログ表示) Or pobjCmd.IsParmNoMsg() Then
                     Try
                         If pb次の文書に印刷ページを引き継ぐ Then
-                            '  0 start,-1 end pages
-                            .PrintPagesSilent(pint開始ページ - 1, pint終了ページ - 1, 2, True, True)
-                        Else
-                            For iCopy As Integer = 1 To piPrintCont
-                                ' 0 start,-1 end pages
-                                .PrintPagesSilent(ne - 1, ns - 1, 2, True, True)
-                                ' ｷｬﾝｾﾙONの場合    
-                                System.Windows.Forms.Application.DoEvents()
-                                If gbCancelFlg Then
-                                    Exit For
-                                End If
-                            Next
+                            ' The carried range is fitted to the page count, as for slides, and
+                            ' printed as many times as asked. Past the last page nothing prints.
+                            If tiPageCnt < pint開始ページ Then
+                                Return True
+                            End If
+                            ne = pint開始ページ
+                            ns = Math.Min(pint終了ページ, tiPageCnt)
                         End If
+                        For iCopy As Integer = 1 To piPrintCont
+                            ' 0 start,-1 end pages
+                            .PrintPagesSilent(ne - 1, ns - 1, 2, True, True)
+                            ' ｷｬﾝｾﾙONの場合    
+                            System.Windows.Forms.Application.DoEvents()
+                            If gbCancelFlg Then
+                                Exit For
+                            End If
+                        Next
                     Catch ex As Exception
+                        clsLib.ErrMsg("f_PrintOut_PDF() ", ex, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
                         gbCancelFlg = True
                         Return True
                     End Try
@@ -1551,7 +1558,7 @@ Public Class clsPrintCtl
 
         ElseIf Not IO.File.Exists(pstrFileName) Then
             clsLib.ErrMsg("ファイルが存在しません。" & vbCrLf & "[" & pstrFileName & "]", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
-            Exit Function
+            Return False
 
         End If
 
@@ -1631,7 +1638,7 @@ Public Class clsPrintCtl
 
         ElseIf Not IO.File.Exists(pstrFileName) Then
             clsLib.ErrMsg("ファイルが存在しません。" & vbCrLf & "[" & pstrFileName & "]", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
-            Exit Function
+            Return False
 
         End If
 
@@ -1824,15 +1831,11 @@ Public Class clsPrintCtl
                                 Do While (True)
                                     System.Windows.Forms.Application.DoEvents()
                                     System.Threading.Thread.Sleep(100)
-                                    ' ｷｬﾝｾﾙONの場合
-                                    If gbCancelFlg Then
-                                        Exit Do
-                                    End If
-
                                     If pobjProcess.HasExited Then
                                         Exit Do
                                     End If
 
+                                    ' ｷｬﾝｾﾙONの場合
                                     If gbCancelFlg Then
                                         s_exitProcess(pobjProcess)
                                         Return True
@@ -1872,15 +1875,11 @@ Public Class clsPrintCtl
                         Do While (True)
                             System.Windows.Forms.Application.DoEvents()
                             System.Threading.Thread.Sleep(100)
-                            ' ｷｬﾝｾﾙONの場合
-                            If gbCancelFlg Then
-                                Exit Do
-                            End If
-
                             If pobjProcess.HasExited Then
                                 Exit Do
                             End If
 
+                            ' ｷｬﾝｾﾙONの場合
                             If gbCancelFlg Then
                                 s_exitProcess(pobjProcess)
                                 Return True
@@ -2171,6 +2170,17 @@ Public Class clsPrintCtl
                 s_exitProcess(m_tAppProcess.oAcrobat)
             End If
         End If
+        If (Not m_tExistApp.oIE Is Nothing) Then
+            If piAppKbn = E_APP.All OrElse piAppKbn = E_APP.IE Then
+                Try
+                    m_tExistApp.oIE.Quit()
+                Catch
+                Finally
+                    ReleaseComObject(m_tExistApp.oIE)
+                    m_tExistApp.oIE = Nothing
+                End Try
+            End If
+        End If
 
     End Function
     ''' <summary>
@@ -2197,8 +2207,8 @@ Public Class clsPrintCtl
                     tht.Add(".DOCM", tstrAPP)
                 End If
                 pobjApp.Quit(SaveChanges:=False)
-                pobjApp = Nothing
                 ReleaseComObject(pobjApp)
+                pobjApp = Nothing
             End If
 
             '------ Excel.Application --------------------------------
@@ -2213,8 +2223,8 @@ Public Class clsPrintCtl
                 End If
                 pobjApp.Quit()          ' Excelはこれが無いとｼｬｯﾄﾀﾞｳﾝ中に処理遅延ありの
                 ' 場合、終了時に保存ダイアログが出る
-                pobjApp = Nothing
                 ReleaseComObject(pobjApp)
+                pobjApp = Nothing
             End If
 
             '------ PowerPoint.Application ---------------------------
@@ -2227,8 +2237,8 @@ Public Class clsPrintCtl
                     tht.Add(".PPTM", tstrAPP)
                 End If
                 pobjApp.Quit()
-                pobjApp = Nothing
                 ReleaseComObject(pobjApp)
+                pobjApp = Nothing
             End If
 
             '------ Visio.InvisibleApp -------------------------------
@@ -2240,8 +2250,8 @@ Public Class clsPrintCtl
                     tht.Add(".VDX", tstrAPP)
                 End If
                 pobjApp.Quit()
-                pobjApp = Nothing
                 ReleaseComObject(pobjApp)
+                pobjApp = Nothing
             End If
 
             '------ AcroExch.AVDoc -----------------------------------
@@ -2261,8 +2271,8 @@ Public Class clsPrintCtl
             End If
 
         Finally
-            pobjApp = Nothing
             ReleaseComObject(pobjApp)
+            pobjApp = Nothing
             GC.Collect()
         End Try
 
@@ -2569,12 +2579,13 @@ Public Class clsPrintCtl
             ' gstrPDF_AppName and giPDF_AppVer are globals read later by f_PrintOut_Other_PDF and
             ' f_FilePrint.
             gstrPDF_AppName = strFindApp
-            objversionInfo = FileVersionInfo.GetVersionInfo(gstrPDF_AppName)
-            giPDF_AppVer = objversionInfo.FileMajorPart
 
-            ' A reader is started only after a successful lookup, for major versions below 10, and
-            ' only when none is running. It is given input idle plus 5 s.
+            ' The version is read and a reader is started only after a successful lookup; the
+            ' reader only for major versions below 10, and only when none is running. It is given
+            ' input idle plus 5 s.
             If tiretVal > 31 Then
+                objversionInfo = FileVersionInfo.GetVersionInfo(gstrPDF_AppName)
+                giPDF_AppVer = objversionInfo.FileMajorPart
                 If giPDF_AppVer < 10 Then
                     pobjProcess = New Process
                     objProcesses = Diagnostics.Process.GetProcessesByName(IO.Path.GetFileNameWithoutExtension(strFindApp))
@@ -2602,10 +2613,12 @@ Public Class clsPrintCtl
         If exAD = True Then
             Try
 
-                ' The instance is held only in the local oo and is not stored in m_tExistApp;
-                ' creation errors are ignored.
+                ' The instance is held only in the local oo and is not stored in m_tExistApp, so
+                ' it is quit and released here; errors are ignored.
                 oo = CreateObject(C_APP_IE)
                 System.Threading.Thread.Sleep(1000)
+                oo.Quit()
+                ReleaseComObject(oo)
             Catch ex As Exception
 
             End Try

@@ -171,8 +171,12 @@ Public Class frm印刷確認
                 End If
             End If
 
-            ' Typing is limited to digits and backspace, with at most 3 characters.
-            m_i印刷部数 = Integer.Parse(txt印刷部数.Text)
+            ' Typing is limited to digits and backspace, with at most 3 characters; an empty or
+            ' pasted count that is not a number is refused and the dialog stays open.
+            If Not Integer.TryParse(txt印刷部数.Text, m_i印刷部数) Then
+                Call clsLib.Warning("印刷部数が正しく設定されていません。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
+                Exit Sub
+            End If
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
 

@@ -92,6 +92,50 @@ Public Class BatchPrintTests
     End Sub
 
     <Fact>
+    Public Sub Dialog_CarriedRangePrintsEachCopyOfAPdf()
+        WriteSJIS(m_ini, "[全体]", "部数印刷=DOC")
+        Dim strDoc As String = Doc(m_dir, "a.doc", 4)
+        Dim strPdf As String = Doc(m_dir, "b.pdf", 5)
+        Dim lines() As String = PrintFromWindow({strDoc, strPdf},
+            Sub(frm)
+                frm.txt印刷部数.Text = "2"
+                Answering({Confirm(Sub(dlg)
+                                       dlg.rdoページ指定.Checked = True
+                                       dlg.cbo開始ページ.SelectedItem = 2
+                                       dlg.cbo終了ページ.SelectedItem = 3
+                                       dlg.chk次の文書に引き継ぐ.Checked = True
+                                       dlg.chk次の文書から確認しない.Checked = True
+                                   End Sub)},
+                          AddressOf frm.btn一括印刷.PerformClick)
+            End Sub)
+        Assert.Equal({Line("Word", strDoc, "pages 2-3", 2), Line("Acrobat", strPdf, "pages 2-3"), Line("Acrobat", strPdf, "pages 2-3")}, lines)
+    End Sub
+
+    <Fact>
+    Public Sub Dialog_CopiesThatAreNotANumberAreRefused()
+        Dim strDoc As String = Doc(m_dir, "a.doc", 1)
+        Dim shown As List(Of String) = Nothing
+        ' The clicks are posted to the dialog, so the message box the first opens is answered in turn;
+        ' then a count is typed and OK clicked again.
+        Dim lines() As String = PrintFromWindow({strDoc},
+            Sub(frm) shown = Answering({Sub(dlg)
+                                            Dim dialog As frm印刷確認 = CType(dlg, frm印刷確認)
+                                            dialog.txt印刷部数.Text = ""
+                                            dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                                                     Try
+                                                                                         dialog.btnOK.PerformClick()
+                                                                                     Finally
+                                                                                         dialog.txt印刷部数.Text = "2"
+                                                                                         dialog.btnOK.PerformClick()
+                                                                                     End Try
+                                                                                 End Sub))
+                                        End Sub, Click("OK")},
+                                       AddressOf frm.btn一括印刷.PerformClick))
+        Assert.Equal("印刷部数が正しく設定されていません。", shown.Last)
+        Assert.Equal({Line("Word", strDoc, "pages 1-1", 2)}, lines)
+    End Sub
+
+    <Fact>
     Public Sub Dialog_ActiveSheetAndChosenSheets()
         Dim strBook As String = Doc(m_dir, "a.xls", 3)
         Dim strBook2 As String = Doc(m_dir, "b.xlsx", 3)

@@ -81,11 +81,16 @@ Friend Module Helpers
 
     ''' <summary>Runs the program's start with args and returns the lines the stand-ins printed.</summary>
     Friend Function PrintLines(ParamArray args() As String) As String()
+        Return Printed(Sub() basStartUp.main(args))
+    End Function
+
+    ''' <summary>Runs action and returns the lines the stand-ins printed.</summary>
+    Friend Function Printed(ByVal action As Action) As String()
         Dim writer As New StringWriter
         Dim original As TextWriter = Console.Out
         Console.SetOut(writer)
         Try
-            basStartUp.main(args)
+            action()
         Finally
             Console.SetOut(original)
         End Try

@@ -134,6 +134,47 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub DropPrint_SearchesTheSubfoldersOfAHiddenFolder()
+        WriteSJIS(m_ini, "[全体]", "文書毎の確認ダイアログ表示=NO")
+        ' Mono reports a folder whose name starts with a dot as hidden as well.
+        Dim strFolder As String = Path.Combine(m_dir, ".drop")
+        Dim strDoc As String = Doc(Directory.CreateDirectory(Path.Combine(strFolder, "sub")).FullName, "a.doc", 1)
+        ghtAppExist = clsPrintCtl.f_GetExistApp()
+        pobjPrintForm = New frmPrint
+        Dim shown As List(Of String) = Nothing
+        Dim lines() As String = Printed(Sub() shown = Answering({}, Sub() Assert.True(New clsPrintCtl().af_DropPrint(strFolder))))
+        Assert.Empty(shown)
+        Assert.Equal({"Word: " & strDoc & " pages 1-1 copies 1 printer OfficePrinter"}, lines)
+    End Sub
+
+    <Fact>
+    Public Sub ListPrint_StopAfterAFailureEndsEveryPass()
+        WriteSJIS(m_ini, "[全体]", "文書毎の確認ダイアログ表示=NO", "部数印刷=ALL")
+        Dim strBroken As String = Path.Combine(m_dir, "broken.doc")
+        File.WriteAllText(strBroken, "x" & vbNullChar)
+        Dim strDoc As String = Doc(m_dir, "a.doc", 1)
+        ghtAppExist = clsPrintCtl.f_GetExistApp()
+        Dim shown As List(Of String) = Nothing
+        Dim lines() As String = Printed(Sub() shown = Answering({Click("OK"), Click("Yes")},
+                                                                 Sub() Call New clsPrintCtl().f_ListPrint(New ArrayList({strBroken, strDoc}), 2)))
+        pobjPrintForm.umEnd()
+        Assert.Equal("印刷を終了しますか？", shown.Last)
+        Assert.Equal(2, shown.Count)
+        Assert.Empty(lines)
+    End Sub
+
+    <Fact>
+    Public Sub CloseApp_QuitsAndReleasesTheBrowser()
+        WriteSJIS(m_ini, "[全体]", "文書毎の確認ダイアログ表示=NO")
+        Dim strHtml As String = Doc(m_dir, "f.htm", 1)
+        ghtAppExist = clsPrintCtl.f_GetExistApp()
+        Dim objCtl As New clsPrintCtl
+        Assert.Equal({"IE: " & strHtml & " page copies 1 printer OfficePrinter"}, Printed(Sub() objCtl.f_PrintOut(strHtml, 1, False)))
+        objCtl.f_CloseApp()
+        Assert.Null(objCtl.m_tExistApp.oIE)
+    End Sub
+
+    <Fact>
     Public Sub Licence_WarnsFromTheEleventhFile()
         Dim files As New List(Of String)
         For i As Integer = 1 To 10

@@ -29,6 +29,9 @@ Namespace InternetExplorer
                 PrintLine("IE", m_strFile, "page", 1)
             End If
         End Sub
+
+        Public Sub Quit()
+        End Sub
     End Class
 
 End Namespace
