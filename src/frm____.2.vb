@@ -239,7 +239,7 @@ Public Class frm環境設定
                 m_objIni.Log.up出力有無_エラーログ = "NO"
             End If
             ' Trimmed because the multiline box can hold surrounding spaces or line breaks.
-            m_objIni.Log.upファイル名 = Trim(Me.txtLog_LogFile.Text)
+            m_objIni.Log.upファイル名 = Me.txtLog_LogFile.Text.Trim
 
             ' Updated at once so the view and delete buttons, and the rest of the program, use the
             ' new log name without a restart.
@@ -302,8 +302,12 @@ Public Class frm環境設定
             If IO.File.Exists(gsLogFile) = True Then
                 ' The file is deleted only after the user answers Yes.
                 If clsLib.MsgYesNo("【" + gsLogFile + "】を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, Nothing) = MsgBoxResult.Yes Then
-                    IO.File.Delete(gsLogFile)
-                    clsLib.Infomation("削除しました。", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
+                    Try
+                        IO.File.Delete(gsLogFile)
+                        clsLib.Infomation("削除しました。", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
+                    Catch ex As Exception
+                        clsLib.ErrMsg("EV_Button_Click() ", ex, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
+                    End Try
                 End If
             Else
                 clsLib.Warning("【" + gsLogFile + "】は作成されていません。", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, Nothing)

@@ -43,7 +43,8 @@ Public Class SettingsTests
                 frm.txtOther_WaitExt.Text = "htm"
                 frm.txtOther_WaitTime.Text = "4"
                 frm.txt次の文書印刷までの待ち時間.Text = "60"
-                frm.txtLog_LogFile.Text = strNewLog
+                ' The box is multiline: a line break left after the name is not part of it.
+                frm.txtLog_LogFile.Text = strNewLog & vbCrLf
                 frm.btn設定保存.PerformClick()
                 Assert.True(frm.IsModified)
             End Sub)
