@@ -779,9 +779,9 @@ Public Class frmDocPrint
             ' painted here: LightBlue for selected rows and White for the rest. The row at
             ' m_intMouseIndex gets CadetBlue text, which is why code that changes m_intMouseIndex
             ' calls lstFile.Refresh().
-            e.Graphics.FillRectangle(New SolidBrush(LightBlue), e.Bounds)
+            e.Graphics.FillRectangle(Brushes.LightBlue, e.Bounds)
         Else
-            e.Graphics.FillRectangle(New SolidBrush(White), e.Bounds)
+            e.Graphics.FillRectangle(Brushes.White, e.Bounds)
         End If
 
         ' e.Index is -1 when the list has no items, so only the background is painted then.
@@ -1157,14 +1157,16 @@ Public Class frmDocPrint
         '文字列の大きさ
         Dim sz As New SizeF
 
-        For i As Integer = 0 To lstFile.Items.Count - 1
-            ' HorizontalExtent is set to the widest item so the horizontal scrollbar reaches the
-            ' end of long paths. Every item is measured on each call.
-            Dim szTemp As SizeF = Me.CreateGraphics.MeasureString(lstFile.Items(i).ToString, lstFile.Font)
-            If sz.Width < szTemp.Width Then
-                sz.Width = szTemp.Width
-            End If
-        Next
+        Using g As Graphics = Me.CreateGraphics
+            For i As Integer = 0 To lstFile.Items.Count - 1
+                ' HorizontalExtent is set to the widest item so the horizontal scrollbar reaches the
+                ' end of long paths. Every item is measured on each call.
+                Dim szTemp As SizeF = g.MeasureString(lstFile.Items(i).ToString, lstFile.Font)
+                If sz.Width < szTemp.Width Then
+                    sz.Width = szTemp.Width
+                End If
+            Next
+        End Using
         lstFile.HorizontalExtent = CInt(sz.Width)
 
     End Sub
@@ -1203,7 +1205,7 @@ Public Class frmDocPrint
 				'*****ファイル追加*****
 				lstFile.BeginUpdate()
 				f_FileAddStart(.FileNames)
-				.InitialDirectory = .FileName
+				.InitialDirectory = GetDirectoryName(.FileName)
 				lstFile.EndUpdate()
 
 			End If
@@ -1593,14 +1595,15 @@ Public Class frmDocPrint
         Dim cnt As Integer
 
         Try
-            ' False overwrites any existing file, and errors are ignored.
+            ' False overwrites any existing file; an error is shown.
             Dim objWrite As New System.IO.StreamWriter(psFileName, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
 
             For cnt = 0 To lstFile.Items.Count - 1
                 objWrite.WriteLine(lstFile.Items(cnt))
             Next
             objWrite.Close()
-        Catch
+        Catch ex As Exception
+            clsLib.ErrMsg("s_文書リストを保存_書き込み() ", ex, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, Nothing)
         End Try
 
     End Sub
