@@ -73,42 +73,32 @@ Public Class BatchPrintTests
     End Sub
 
     <Fact>
-    Public Sub Dialog_PageRangeIsCarriedToTheNextDocument()
+    Public Sub Dialog_PageRangeIsCarriedToTheNextDocuments()
+        WriteSJIS(m_ini, "[全体]", "部数印刷=DOC")
         Dim strA As String = Doc(m_dir, "a.doc", 4)
         Dim strB As String = Doc(m_dir, "b.docx", 5)
+        Dim strPdf As String = Doc(m_dir, "c.pdf", 5)
         Dim pages As Integer = 0
-        Dim lines() As String = PrintFromWindow({strA, strB},
-            Sub(frm) Answering({Confirm(Sub(dlg)
-                                            pages = dlg.cbo終了ページ.Items.Count
-                                            dlg.rdoページ指定.Checked = True
-                                            dlg.cbo開始ページ.SelectedItem = 2
-                                            dlg.cbo終了ページ.SelectedItem = 3
-                                            dlg.chk次の文書に引き継ぐ.Checked = True
-                                        End Sub),
-                                Confirm(Sub(dlg) Assert.True(dlg.rdoページ指定.Checked))},
-                               AddressOf frm.btn一括印刷.PerformClick))
-        Assert.Equal(4, pages)
-        Assert.Equal({Line("Word", strA, "pages 2-3"), Line("Word", strB, "pages 2-3")}, lines)
-    End Sub
-
-    <Fact>
-    Public Sub Dialog_CarriedRangePrintsEachCopyOfAPdf()
-        WriteSJIS(m_ini, "[全体]", "部数印刷=DOC")
-        Dim strDoc As String = Doc(m_dir, "a.doc", 4)
-        Dim strPdf As String = Doc(m_dir, "b.pdf", 5)
-        Dim lines() As String = PrintFromWindow({strDoc, strPdf},
+        ' Once asking stops, the PDF prints the carried range silently, each copy.
+        Dim lines() As String = PrintFromWindow({strA, strB, strPdf},
             Sub(frm)
                 frm.txt印刷部数.Text = "2"
                 Answering({Confirm(Sub(dlg)
+                                       pages = dlg.cbo終了ページ.Items.Count
                                        dlg.rdoページ指定.Checked = True
                                        dlg.cbo開始ページ.SelectedItem = 2
                                        dlg.cbo終了ページ.SelectedItem = 3
                                        dlg.chk次の文書に引き継ぐ.Checked = True
+                                   End Sub),
+                           Confirm(Sub(dlg)
+                                       Assert.True(dlg.rdoページ指定.Checked)
                                        dlg.chk次の文書から確認しない.Checked = True
                                    End Sub)},
                           AddressOf frm.btn一括印刷.PerformClick)
             End Sub)
-        Assert.Equal({Line("Word", strDoc, "pages 2-3", 2), Line("Acrobat", strPdf, "pages 2-3"), Line("Acrobat", strPdf, "pages 2-3")}, lines)
+        Assert.Equal(4, pages)
+        Assert.Equal({Line("Word", strA, "pages 2-3", 2), Line("Word", strB, "pages 2-3", 2),
+                      Line("Acrobat", strPdf, "pages 2-3"), Line("Acrobat", strPdf, "pages 2-3")}, lines)
     End Sub
 
     <Fact>
