@@ -6,15 +6,7 @@ Public Class BatchPrintTests
 
     ''' <summary>Opens the window with the files (all selected), lets act print, returns the printed lines.</summary>
     Private Function PrintFromWindow(ByVal files() As String, ByVal act As Action(Of frmDocPrint)) As String()
-        Dim writer As New StringWriter
-        Dim original As TextWriter = Console.Out
-        Console.SetOut(writer)
-        Try
-            RunMain(files.Select(AddressOf Win).ToArray, act)
-        Finally
-            Console.SetOut(original)
-        End Try
-        Return writer.ToString.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Return Printed(Sub() RunMain(files.Select(AddressOf Win).ToArray, act))
     End Function
 
     Private Function Line(ByVal program As String, ByVal file As String, ByVal what As String, Optional ByVal copies As Integer = 1, Optional ByVal printer As String = "OfficePrinter") As String
