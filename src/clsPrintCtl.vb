@@ -103,7 +103,7 @@ Public Class clsPrintCtl
     Private Enum E_OLECMDEXECOPT As Integer
         OLECMDEXECOPT_DODEFAULT = 0
         OLECMDEXECOPT_PROMPTUSER = 1
-        LECMDEXECOPT_DONTPROMPTUSER = 2
+        OLECMDEXECOPT_DONTPROMPTUSER = 2
         OLECMDEXECOPT_SHOWHELP = 3
     End Enum
     Private Enum E_OLECMDF As Integer
@@ -1181,11 +1181,7 @@ Public Class clsPrintCtl
                                 If s2.Equals("全て") Then
                                     oPre.PrintOut(Copies:=i)
                                 Else
-                                    Dim tris As Integer
-                                    Dim trie As Integer
-                                    tris = s
-                                    trie = e
-                                    oPre.PrintOut(From:=tris, To:=trie, Copies:=i)
+                                    oPre.PrintOut(From:=s, To:=e, Copies:=i)
                                 End If
                             Else
 
@@ -1469,7 +1465,7 @@ Public Class clsPrintCtl
 
                     ' DONTPROMPTUSER prints without IE's print dialog. Copies are made by
                     ' repeating the command.
-                    m_tExistApp.oIE.ExecWB(E_OLECMDID.OLECMDID_PRINT, E_OLECMDEXECOPT.LECMDEXECOPT_DONTPROMPTUSER)
+                    m_tExistApp.oIE.ExecWB(E_OLECMDID.OLECMDID_PRINT, E_OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER)
                     System.Threading.Thread.Sleep(1000)
                     System.Windows.Forms.Application.DoEvents()
                     ' ｷｬﾝｾﾙONの場合
@@ -1486,7 +1482,7 @@ Public Class clsPrintCtl
 
                         For i = 1 To j
 
-                            m_tExistApp.oIE.ExecWB(E_OLECMDID.OLECMDID_PRINT, E_OLECMDEXECOPT.LECMDEXECOPT_DONTPROMPTUSER)
+                            m_tExistApp.oIE.ExecWB(E_OLECMDID.OLECMDID_PRINT, E_OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER)
                             System.Threading.Thread.Sleep(200)
                             System.Windows.Forms.Application.DoEvents()
 
@@ -2432,13 +2428,11 @@ Public Class clsPrintCtl
     ''' </summary>
     Friend Shared Function f_getAPName(ByVal pstrFileName As String) As String
         Const wk_size = 260
-        Dim Str1, Str2 As String
+        Dim Str1 As String
         Dim retVal As Integer
 
         Str1 = Space(wk_size)   ' APName 
-        Str2 = Space(wk_size)   ' 文字処理 （C言語の空きスペース分必要）
-        Str2 = pstrFileName
-        retVal = FindExecutable(Str2, Nothing, Str1)
+        retVal = FindExecutable(pstrFileName, Nothing, Str1)
         ' 戻りはアプリケーション名
         Str1 = Left(Str1, InStr(Str1, vbNullChar) - 1)
         f_getAPName = Str1

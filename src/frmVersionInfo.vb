@@ -19,7 +19,7 @@ Public Class frmVersionInfo
 
         pstrItem(0) = "Microsoft Word"
         ' ProgIDs are matched among the table's values, not its keys.
-        If ghtAppExist.ContainsValue("Word.Application") Then
+        If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_WORD) Then
             pstrItem(1) = "インストール済み"
         Else
             pstrItem(1) = "未"
@@ -27,7 +27,7 @@ Public Class frmVersionInfo
         lvインストールAP.Items.Add(New ListViewItem(pstrItem))
 
         pstrItem(0) = "Microsoft Excel"
-        If ghtAppExist.ContainsValue("Excel.Application") Then
+        If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_EXCEL) Then
             pstrItem(1) = "インストール済み"
         Else
             pstrItem(1) = "未"
@@ -35,7 +35,7 @@ Public Class frmVersionInfo
         lvインストールAP.Items.Add(New ListViewItem(pstrItem))
 
         pstrItem(0) = "Microsoft PowerPoint"
-        If ghtAppExist.ContainsValue("PowerPoint.Application") Then
+        If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_POWERPOINT) Then
             pstrItem(1) = "インストール済み"
         Else
             pstrItem(1) = "未"
@@ -44,7 +44,7 @@ Public Class frmVersionInfo
 
         pstrItem(0) = "Microsoft Visio"
         ' Visio is detected through its invisible-instance ProgID, unlike the other programs.
-        If ghtAppExist.ContainsValue("Visio.InvisibleApp") Then
+        If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_VISIO) Then
             pstrItem(1) = "インストール済み"
         Else
             pstrItem(1) = "未"
@@ -52,7 +52,7 @@ Public Class frmVersionInfo
         lvインストールAP.Items.Add(New ListViewItem(pstrItem))
 
         pstrItem(0) = "Adobe Acrobat"
-        If ghtAppExist.ContainsValue("AcroExch.AVDoc") Then
+        If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_ACROBAT) Then
             pstrItem(1) = "インストール済み"
         Else
             pstrItem(1) = "未"

@@ -12,7 +12,7 @@ Public Class frmスプラッシュフォーム
         lblVersionInfo.Text = pstrAppFileName & vbCrLf & "Ver:" & pstrAppVer
         lblCopyrightc.Text = pstrAppCopyright
 
-        tim表示時間.Interval = CInt(2000)
+        tim表示時間.Interval = 2000
         tim表示時間.Enabled = True
         Me.Show()
 

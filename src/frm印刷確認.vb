@@ -301,8 +301,8 @@ Public Class frm印刷確認
                 End If
             Case ".PDF"
                 rdo全て.Enabled = True
-                ' Page range for PDF is offered only when ghtAppExist holds "AcroExch.AVDoc".
-                If ghtAppExist.ContainsValue("AcroExch.AVDoc") Then
+                ' Page range for PDF is offered only when Acrobat is installed.
+                If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_ACROBAT) Then
                     rdoページ指定.Enabled = True
                 Else
                     rdoページ指定.Enabled = False
@@ -389,7 +389,7 @@ Public Class frm印刷確認
                     cbo終了ページ.Enabled = True
                     rdoアクティブシート.Enabled = False
                 Case ".PDF"
-                    If ghtAppExist.ContainsValue("AcroExch.AVDoc") Then
+                    If ghtAppExist.ContainsValue(clsPrintCtl.C_APP_ACROBAT) Then
                         rdoページ指定.Enabled = True
                         cbo開始ページ.Enabled = True
                         cbo終了ページ.Enabled = True
