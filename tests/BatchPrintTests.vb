@@ -1,4 +1,4 @@
-''' <summary>Job 6: printing from the main window, the per-document dialog and cancelling.</summary>
+''' <summary>Printing from the main window, the per-document dialog and cancelling.</summary>
 Public Class BatchPrintTests
 
     Private ReadOnly m_dir As String = NewFolder()

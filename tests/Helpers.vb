@@ -19,7 +19,7 @@ Friend Module Helpers
         Return strDir
     End Function
 
-    ''' <summary>A path as it is written on the command line, with \ (PLAN: / marks an option).</summary>
+    ''' <summary>A path as it is written on the command line, with \, as the program takes / for an option mark.</summary>
     Friend Function Win(ByVal path As String) As String
         Return path.Replace("/", "\")
     End Function

@@ -1,4 +1,4 @@
-''' <summary>Job 5 and 6: the main window's list and printing, through frmDocPrint's own handlers.</summary>
+''' <summary>The main window's list and printing, through frmDocPrint's own handlers.</summary>
 Public Class MainWindowTests
 
     Private ReadOnly m_dir As String = NewFolder()

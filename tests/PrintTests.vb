@@ -1,4 +1,4 @@
-''' <summary>Job 3 and 4: command-line printing of each type through basStartUp, and the rules it rests on.</summary>
+''' <summary>Command-line printing of each type through basStartUp, and the rules it rests on.</summary>
 Public Class PrintTests
 
     Private ReadOnly m_dir As String = NewFolder()

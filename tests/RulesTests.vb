@@ -1,4 +1,4 @@
-''' <summary>The rules the jobs rest on: INI files, the log switches, /NoMsg, command-line parsing.</summary>
+''' <summary>The rules printing rests on: INI files, the log switches, /NoMsg, command-line parsing.</summary>
 Public Class RulesTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Job 7 and 8: the settings window, shortcuts, the log, help, version and splash windows.</summary>
+''' <summary>The settings window, shortcuts, the log, help, version and splash windows.</summary>
 Public Class SettingsTests
 
     Private ReadOnly m_dir As String = NewFolder()

@@ -1,4 +1,4 @@
-''' <summary>Job 1 and 2: the main window as the program's start opens it.</summary>
+''' <summary>The main window as the program's start opens it.</summary>
 Public Class StartTests
 
     <Fact>
