@@ -4,9 +4,8 @@ Public Class StartTests
     <Fact>
     Public Sub Start_ListsPrintersWithDefaultAndRestoresSavedListThenSavesItOnClose()
         Dim strDir As String = NewFolder()
-        Dim strDoc As String = Path.Combine(strDir, "a.doc")
+        Dim strDoc As String = Doc(strDir, "a.doc", 1)
         Dim strAdded As String = Path.Combine(strDir, "b.xls")
-        File.WriteAllText(strDoc, "1")
         Reset()
         WriteSJIS(SavedList, strDoc)
         Try
@@ -25,10 +24,8 @@ Public Class StartTests
     <Fact>
     Public Sub Start_WithListSkipsCommentLinesAndTakesQuotedPaths()
         Dim strDir As String = NewFolder()
-        Dim strDoc As String = Path.Combine(strDir, "a.doc")
-        Dim strBook As String = Path.Combine(strDir, "b b.xls")
-        File.WriteAllText(strDoc, "1")
-        File.WriteAllText(strBook, "1")
+        Dim strDoc As String = Doc(strDir, "a.doc", 1)
+        Dim strBook As String = Doc(strDir, "b b.xls", 1)
         Dim strList As String = Path.Combine(strDir, "list.txt")
         WriteSJIS(strList, "' " & strDoc, """" & strBook & """", strDoc)
         Reset()
